@@ -1,0 +1,3 @@
+Public Class 名称変更
+
+End Class
