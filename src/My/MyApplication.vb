@@ -12,7 +12,7 @@ Namespace My
             For Each userdirfile In My.Computer.FileSystem.GetDirectories(ffInstDir & "user")
                 Dim temp As String = userdirfile
                 ' Keeps only the last path segment, the profile folder's own name.
-                Dim str() As String = temp.Split("\")
+                Dim str() As String = temp.Split(System.IO.Path.DirectorySeparatorChar)
                 userdir(userCount) = str(str.Length - 1)
                 userCount = userCount + 1
             Next
