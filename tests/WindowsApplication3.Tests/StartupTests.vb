@@ -2,6 +2,8 @@ Public Class StartupTests
     <Fact>
     Public Sub StartupListsTheCharacterFoldersAndFillsTheCachedNames()
         Dim work As New Workspace()
+        work.AddCharacter("alice")
+        work.AddCharacter("bob")
         ' Names cached in mcr.mdb by an earlier reading.
         srcUserName(0) = "alice"
         srcUserName(1) = "bob"
@@ -9,9 +11,6 @@ Public Class StartupTests
             screen.writeMacroToDB2(0, 0, 0)
             screen.writeMacroToDB2(1, 0, 0)
         End Using
-        Workspace.ClearState()
-        work.AddCharacter("alice")
-        work.AddCharacter("bob")
         Workspace.ClearState()
         ' The installer's value, in a registry store of the test's own.
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(work.Folder, "registry"))
