@@ -27,7 +27,7 @@ Public Class 金庫Dialog
         TreeView1.BeginUpdate()
         TreeView1.Nodes.Add(userName(userNo), userName(userNo))
         For j = 0 To 4
-            If Not File.Exists(ffInstDir & "user\" & userdir(userNo) & nodekey(j)) = 3 Then
+            If File.Exists(ffInstDir & "user\" & userdir(userNo) & nodekey(j)) Then
                 buf = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(userNo) & nodekey(j))
                 TreeView1.Nodes(userName(userNo)).Nodes.Add(filePath(j), filePath(j))
                 ' The byte at &H20 holds one more than the record count; a value of 0 or 1 reads
@@ -91,6 +91,8 @@ Public Class 金庫Dialog
         totaladd = 0
         For l = 0 To userCount - 1
             For k = 0 To 4
+                ' A container whose file was missing at load has no node.
+                If TreeView1.Nodes(userName(l)).Nodes(filePath(k)) Is Nothing Then Continue For
                 j = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).GetNodeCount(False)
                 For i = 0 To j - 1
                     ' Like also treats ?, # and [ ] in the search text as wildcards, and empty
@@ -125,6 +127,7 @@ Public Class 金庫Dialog
         filePath(4) = "モグサッチェル"
         For l = 0 To userCount - 1
             For k = 0 To 4
+                If TreeView1.Nodes(userName(l)).Nodes(filePath(k)) Is Nothing Then Continue For
                 i = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).GetNodeCount(False)
                 For j = 0 To i - 1
                     TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(j).ForeColor = Color.Black

@@ -86,6 +86,20 @@ Public Class StorageTests
     End Sub
 
     <Fact>
+    Public Sub AMissingContainerFileIsLeftOutOfTheListTheSearchAndTheClearing()
+        Dim storage As 金庫Dialog = 金庫(0)
+        File.Delete(Path.Combine(work.Folder, "user", "bob", "sb.dat"))
+        storage.Button3.PerformClick()
+        Dim bob As TreeNode = storage.TreeView1.Nodes("bob")
+        Assert.Equal({"モグ金庫", "モグロッカー", "収納", "手持ち"}, Texts(bob.Nodes))
+        storage.TextBox1.Text = "Potion"
+        storage.Button1.PerformClick()
+        Assert.Equal({"bob　(4)", "全キャラ合計で9個あります。"}, {bob.Text, storage.Label3.Text})
+        storage.Button2.PerformClick()
+        Assert.Equal("bob", bob.Text)
+    End Sub
+
+    <Fact>
     Public Sub ItemMenuRenamesTheItemAndSearchesForIt()
         Dim storage As 金庫Dialog = 金庫(0)
         Dim potion As TreeNode = storage.TreeView1.Nodes("alice").Nodes("モグ金庫").Nodes(0)
