@@ -95,9 +95,9 @@ Public Class 金庫Dialog
                 If TreeView1.Nodes(userName(l)).Nodes(filePath(k)) Is Nothing Then Continue For
                 j = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).GetNodeCount(False)
                 For i = 0 To j - 1
-                    ' Like also treats ?, # and [ ] in the search text as wildcards, and empty
-                    ' text matches every item.
-                    If Not TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).Text Like "*" & TextBox1.Text & "*" Then
+                    ' Like also treats ? and # in the search text as wildcards, a [ is matched as
+                    ' itself, and empty text matches every item.
+                    If Not TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).Text Like "*" & TextBox1.Text.Replace("[", "[[]") & "*" Then
                         TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).ForeColor = Color.Gray
                     Else
                         TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).ForeColor = Color.Blue

@@ -80,6 +80,11 @@ Public Class StorageTests
         Assert.Equal(Drawing.Color.Black, vault.Nodes(1).ForeColor)
         Assert.Equal({"モグ金庫", "alice", ""}, {vault.Text, vault.Parent.Text, storage.Label3.Text})
 
+        ' A [ in the search text is matched as itself.
+        storage.TextBox1.Text = "["
+        storage.Button1.PerformClick()
+        Assert.Equal("全キャラ合計で0個あります。", storage.Label3.Text)
+
         work.WriteContainer("bob", "sb.dat", 4097, 12)
         storage.Button3.PerformClick()
         Assert.Equal({"Potion", "Ether"}, Texts(storage.TreeView1.Nodes("bob").Nodes("モグサッチェル").Nodes))
