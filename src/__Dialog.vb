@@ -24,6 +24,12 @@ Public Class 金庫Dialog
         ' Item records start at &H30 + modAdd = &H2B8; modAdd is &H288 (648) and is added to every
         ' offset below.
         Dim modAdd As Integer = Val("&H2B8") - Val("&H30") ' 各キャラ金庫格納場所 標準 = &H30  取得鯖側 金庫修正 = &H2B8
+        ' A character whose name was not read yet, from the files or the database, is shown by its
+        ' folder name, as reading names it.
+        If userName(userNo) = "" Then
+            srcUserName(userNo) = userdir(userNo)
+            userName(userNo) = userdir(userNo)
+        End If
         TreeView1.BeginUpdate()
         TreeView1.Nodes.Add(userName(userNo), userName(userNo))
         For j = 0 To 4

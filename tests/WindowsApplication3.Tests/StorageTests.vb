@@ -105,6 +105,13 @@ Public Class StorageTests
     End Sub
 
     <Fact>
+    Public Sub ACharacterWhoseNameWasNotReadIsListedByItsFolder()
+        userName(1) = Nothing
+        screen.Button4.PerformClick()
+        Assert.Equal({"alice", "bob"}, Texts(金庫(1).TreeView1.Nodes))
+    End Sub
+
+    <Fact>
     Public Sub ItemMenuRenamesTheItemAndSearchesForIt()
         Dim storage As 金庫Dialog = 金庫(0)
         Dim potion As TreeNode = storage.TreeView1.Nodes("alice").Nodes("モグ金庫").Nodes(0)
