@@ -247,9 +247,9 @@ Public Class MainScr
             mySqlConnection.Open()
 
             Dim userCountInt As Integer = 0
-            ' Counts characters up to the first empty entry. In VB a Nothing string compares equal
-            ' to "", so an unset slot also ends the count.
-            Do While userName(userCountInt) <> ""
+            ' Counts characters up to the first empty entry, at most 20. In VB a Nothing string
+            ' compares equal to "", so an unset slot also ends the count.
+            Do While userCountInt <= 19 AndAlso userName(userCountInt) <> ""
                 userCountInt = userCountInt + 1
             Loop
 
@@ -264,7 +264,7 @@ Public Class MainScr
             Dim userCount, bookCount, pltCount, ctrlCount As Integer
 
             userCount = 0
-            Do While userName(userCount) <> "" Or userCount > 19
+            Do While userCount <= 19 AndAlso userName(userCount) <> ""
                 'DBにユーザーの書き込み
                 'select
                 mySqlCommand = New OleDbCommand("SELECT 名称 FROM マクロ WHERE key = ""USER" & userCount & """", mySqlConnection)
@@ -569,7 +569,7 @@ Public Class MainScr
 
 
             Dim userCountInt2 As Integer = 0
-            Do While userName(userCountInt2) <> ""
+            Do While userCountInt2 <= 19 AndAlso userName(userCountInt2) <> ""
                 userCountInt2 = userCountInt2 + 1
             Loop
 

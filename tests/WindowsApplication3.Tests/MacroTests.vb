@@ -167,6 +167,22 @@ Public Class MacroTests
     End Sub
 
     <Fact>
+    Public Sub AllTwentyCharactersAreWrittenAndReadBack()
+        For i As Integer = 0 To 19
+            userName(i) = "c" & i
+            srcUserName(i) = "c" & i
+        Next
+        srcBookName(19, 0) = "Last"
+        Using dialogs As New Dialogs()
+            screen.writeMacroToDB()
+            Workspace.ClearState()
+            screen.readMacroFromDB()
+            Assert.Equal(0, dialogs.Messages)
+        End Using
+        Assert.Equal({"c19", "Last"}, {srcUserName(19), srcBookName(19, 0)})
+    End Sub
+
+    <Fact>
     Public Sub FileCheckTellsNewChangedUnchangedAndMissingFiles()
         Dim file As String = Path.Combine(work.AddCharacter("alice"), "mcr.dat")
         IO.File.WriteAllBytes(file, {})
