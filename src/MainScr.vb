@@ -200,8 +200,8 @@ Public Class MainScr
             ' The i < src.Length - 6 test keeps src(i + 5) inside the array, so with 60 bytes a
             ' token can start at index 53 at most. An FD byte that passes this test but does not
             ' complete a token is dropped. An FD in the last six bytes is kept as text.
-            If src(i) = Val("&HFD") And i < src.Length - 6 Then
-                If (src(i + 1) = Val("&H07") Or src(i + 1) = Val("&H04") Or src(i + 1) = Val("&H0A") Or src(i + 1) = Val("&H02")) And src(i + 5) = Val("&HFD") Then
+            If src(i) = &HFD And i < src.Length - 6 Then
+                If (src(i + 1) = &H07 Or src(i + 1) = &H04 Or src(i + 1) = &H0A Or src(i + 1) = &H02) And src(i + 5) = &HFD Then
                     ' Pending plain bytes are decoded and appended before the token text, so the
                     ' output keeps the byte order. Each run is decoded as a whole, so a two-byte
                     ' character inside a run stays together.
@@ -964,14 +964,14 @@ Public Class MainScr
     Private Function replaceString(ByVal tmp() As Byte) As String
         Dim No As Integer
 
-        If tmp(1) = Val("&H07") Or tmp(1) = Val("&H0A") Then
-            If tmp(1) = Val("&H0A") Then
+        If tmp(1) = &H07 Or tmp(1) = &H0A Then
+            If tmp(1) = &H0A Then
                 No = tmp(3)
             Else
                 No = tmp(3) * 256 + tmp(4)
             End If
             replaceString = GetIni("item", No.ToString(), "error", ".\item.txt")
-        ElseIf tmp(1) = Val("&H02") Or tmp(1) = Val("&H04") Then
+        ElseIf tmp(1) = &H02 Or tmp(1) = &H04 Then
             replaceString = GetIni(tmp(3).ToString(), tmp(4).ToString(), "error", ".\text.txt")
         Else
             replaceString = ("定型文エラー")

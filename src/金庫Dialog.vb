@@ -23,7 +23,7 @@ Public Class 金庫Dialog
         nodekey(4) = "\sb.dat"
         ' Item records start at &H30 + modAdd = &H2B8; modAdd is &H288 (648) and is added to every
         ' offset below.
-        Dim modAdd As Integer = Val("&H2B8") - Val("&H30") ' 各キャラ金庫格納場所 標準 = &H30  取得鯖側 金庫修正 = &H2B8
+        Dim modAdd As Integer = &H2B8 - &H30 ' 各キャラ金庫格納場所 標準 = &H30  取得鯖側 金庫修正 = &H2B8
         ' A character whose name was not read yet, from the files or the database, is shown by its
         ' folder name, as reading names it.
         If userName(userNo) = "" Then
@@ -38,10 +38,10 @@ Public Class 金庫Dialog
                 TreeView1.Nodes(userName(userNo)).Nodes.Add(filePath(j), filePath(j))
                 ' The byte at &H20 holds one more than the record count; a value of 0 or 1 reads
                 ' nothing, and 255 reads 254 records.
-                For i = 0 To buf(Val("&H20")) - 2
+                For i = 0 To buf(&H20) - 2
                     ' Each record is 8 bytes with a little-endian 16-bit ID at its start; record 2
                     ' reads bytes &H2C8 and &H2C9, so values 5 and 1 give ID 5 + 1 * 256 = 261.
-                    itemId = buf(Val("&H30") + i * 8 + modAdd) + buf(Val("&H31") + i * 8 + modAdd) * 256
+                    itemId = buf(&H30 + i * 8 + modAdd) + buf(&H31 + i * 8 + modAdd) * 256
                     itemName = GetIni("item", itemId.ToString, "error", ".\item.txt")
                     itemName = itemName.Trim(charSet)
                     ' A name of "error", the default passed above, is shown as an undefined item
