@@ -63,10 +63,10 @@ Public Class MainScr
         ' Each character's mcr.ttl holds 20 book titles of 16 bytes each, starting at offset 24.
         ' Title j covers bytes 24 + 16j to 39 + 16j, so the file must hold at least 344 bytes.
         ' Unchanged files (code 2) are skipped, and the book names already in memory stay.
-        For bookCount = 0 To userCount - 1
-            Dim cfnr As Integer = ファイルチェック(ffInstDir & "user\" & userdir(bookCount) & "\mcr.ttl")
-            If cfnr = 0 Or cfnr = 1 Then
-                Dim rs() As Byte = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(bookCount) & "\mcr.ttl")
+        For userNo = 0 To userCount - 1
+            Dim fileState As Integer = ファイルチェック(ffInstDir & "user\" & userdir(userNo) & "\mcr.ttl")
+            If fileState = 0 Or fileState = 1 Then
+                Dim rs() As Byte = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(userNo) & "\mcr.ttl")
                 For j As Integer = 0 To 19
                     Dim bk(15) As Byte
                     For k As Integer = 0 To 15
@@ -75,11 +75,11 @@ Public Class MainScr
                         ' zero character.
                         If bk(k) = 0 Then bk(k) = 32
                     Next
-                    srcBookName(bookCount, j) = sjisenc.GetString(bk).Trim.Replace("'", " ").Replace("""", " ")
-                    bookName(bookCount, j) = 変換(userName(bookCount) + " ブックの名称", srcBookName(bookCount, j))
+                    srcBookName(userNo, j) = sjisenc.GetString(bk).Trim.Replace("'", " ").Replace("""", " ")
+                    bookName(userNo, j) = 変換(userName(userNo) + " ブックの名称", srcBookName(userNo, j))
                 Next
             End If
-            ProgressForm.ProgressBar1.Value = 20 * (bookCount + 1)
+            ProgressForm.ProgressBar1.Value = 20 * (userNo + 1)
             ProgressForm.Update()
         Next
 
@@ -92,11 +92,11 @@ Public Class MainScr
         ProgressForm.ProgressBar1.Value = 0
         ProgressForm.Show()
 
-        Dim ReadByte(59) As Byte
+        Dim nameField(59) As Byte
 
-        Dim macros(1) As Char
-        macros(0) = "@"
-        macros(1) = "＠"
+        Dim separators(1) As Char
+        separators(0) = "@"
+        separators(1) = "＠"
 
         Dim tmptext As String = ""
         ' Book names must already be in bookName before this loop, since the palette and macro
@@ -114,8 +114,8 @@ Public Class MainScr
                     Else
                         macroFileName = "mcr" & bookCount * 10 + mcrPltCount & ".dat"
                     End If
-                    Dim cfnr As Integer = ファイルチェック(ffInstDir & "user\" & userdir(userNo) & "\" & macroFileName)
-                    If cfnr = 0 Or cfnr = 1 Then
+                    Dim fileState As Integer = ファイルチェック(ffInstDir & "user\" & userdir(userNo) & "\" & macroFileName)
+                    If fileState = 0 Or fileState = 1 Then
 
                         Dim macro() As Byte = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(userNo) & "\" & macroFileName)
 
@@ -126,13 +126,13 @@ Public Class MainScr
                         ' and the file must hold at least 7308 bytes.
                         For ctrlCount = 0 To 9
                             For i As Integer = 0 To 59
-                                ReadByte(i) = macro(28 + i + ctrlCount * 380)
+                                nameField(i) = macro(28 + i + ctrlCount * 380)
                             Next
-                            tmptext = 文字列定型文変換(ReadByte)
+                            tmptext = 文字列定型文変換(nameField)
                             ' The text is split on both the ASCII @ and the full-width ＠. For
                             ' "a@b@c" the last part, c, is the macro name and the part before it,
                             ' b, is the palette name.
-                            tmp = tmptext.Split(macros)
+                            tmp = tmptext.Split(separators)
 
 
                             ' Only the first CTRL entry names the palette, and only when it has at
@@ -151,10 +151,10 @@ Public Class MainScr
                             End If
 
                             For i As Integer = 0 To 59
-                                ReadByte(i) = macro(28 + i + ctrlCount * 380 + 3800)
+                                nameField(i) = macro(28 + i + ctrlCount * 380 + 3800)
                             Next
-                            tmptext = 文字列定型文変換(ReadByte)
-                            Dim tmp2() As String = tmptext.Split(macros)
+                            tmptext = 文字列定型文変換(nameField)
+                            Dim tmp2() As String = tmptext.Split(separators)
                             If tmp2.Length > 1 Then
                                 srcMcrNameAlt(userNo, bookCount, mcrPltCount, ctrlCount) = tmp2(tmp2.Length - 1)
                                 mcrNameAlt(userNo, bookCount, mcrPltCount, ctrlCount) = 変換(userName(userNo) + " " + bookName(userNo, bookCount) + " " + mcrPltName(userNo, bookCount, mcrPltCount) + " ALT(" & ctrlCount & ")名称", srcMcrNameAlt(userNo, bookCount, mcrPltCount, ctrlCount))
