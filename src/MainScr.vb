@@ -677,7 +677,7 @@ Public Class MainScr
             End If
         End If
     End Sub
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bookNameCB.SelectedIndexChanged
+    Private Sub bookNameCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bookNameCB.SelectedIndexChanged
         Dim userCountInt, bookCountInt, mcrPltCountInt As Integer
         userCountInt = userNameCB.SelectedIndex
         bookCountInt = bookNameCB.SelectedIndex
@@ -689,7 +689,7 @@ Public Class MainScr
             pltNameCB.Items.Add(mcrPltName(userCountInt, bookCountInt, mcrPltCountInt) & " (" & mcrPltCountInt + 1 & ")")
         Next
     End Sub
-    Private Sub usetNameCB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles userNameCB.MouseUp
+    Private Sub userNameCB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles userNameCB.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Dim userCountInt, bookCountInt, mcrPltCountInt As Integer
             userCountInt = userNameCB.SelectedIndex
@@ -704,7 +704,7 @@ Public Class MainScr
             End If
         End If
     End Sub
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles userNameCB.SelectedIndexChanged
+    Private Sub userNameCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles userNameCB.SelectedIndexChanged
         Dim userCountInt, bookCountInt As Integer
         userCountInt = userNameCB.SelectedIndex
         bookNameCB.Items.Clear()
@@ -732,7 +732,7 @@ Public Class MainScr
             End If
         End If
     End Sub
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pltNameCB.SelectedIndexChanged
+    Private Sub pltNameCB_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pltNameCB.SelectedIndexChanged
 
         Dim userCountInt, bookCountInt, mcrPltCountInt As Integer
         userCountInt = userNameCB.SelectedIndex
