@@ -9,18 +9,18 @@ Public Class 金庫Dialog
         Dim itemId As Integer
         Dim itemName As String
         Dim charSet() As Char = {Chr(&H3C), Chr(&H3E)} ' <>
-        Dim filePath(4) As String
-        Dim nodekey(4) As String
-        filePath(0) = "モグ金庫"
-        nodekey(0) = "\bs.dat"
-        filePath(1) = "モグロッカー"
-        nodekey(1) = "\mb.dat"
-        filePath(2) = "収納"
-        nodekey(2) = "\cl.dat"
-        filePath(3) = "手持ち"
-        nodekey(3) = "\is.dat"
-        filePath(4) = "モグサッチェル"
-        nodekey(4) = "\sb.dat"
+        Dim containerName(4) As String
+        Dim fileName(4) As String
+        containerName(0) = "モグ金庫"
+        fileName(0) = "\bs.dat"
+        containerName(1) = "モグロッカー"
+        fileName(1) = "\mb.dat"
+        containerName(2) = "収納"
+        fileName(2) = "\cl.dat"
+        containerName(3) = "手持ち"
+        fileName(3) = "\is.dat"
+        containerName(4) = "モグサッチェル"
+        fileName(4) = "\sb.dat"
         ' Item records start at &H30 + modAdd = &H2B8; modAdd is &H288 (648) and is added to every
         ' offset below.
         Dim modAdd As Integer = &H2B8 - &H30 ' 各キャラ金庫格納場所 標準 = &H30  取得鯖側 金庫修正 = &H2B8
@@ -33,9 +33,9 @@ Public Class 金庫Dialog
         TreeView1.BeginUpdate()
         TreeView1.Nodes.Add(userName(userNo), userName(userNo))
         For j = 0 To 4
-            If File.Exists(ffInstDir & "user\" & userdir(userNo) & nodekey(j)) Then
-                buf = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(userNo) & nodekey(j))
-                TreeView1.Nodes(userName(userNo)).Nodes.Add(filePath(j), filePath(j))
+            If File.Exists(ffInstDir & "user\" & userdir(userNo) & fileName(j)) Then
+                buf = My.Computer.FileSystem.ReadAllBytes(ffInstDir & "user\" & userdir(userNo) & fileName(j))
+                TreeView1.Nodes(userName(userNo)).Nodes.Add(containerName(j), containerName(j))
                 ' The byte at &H20 holds one more than the record count; a value of 0 or 1 reads
                 ' nothing, and 255 reads 254 records.
                 For i = 0 To buf(&H20) - 2
@@ -51,7 +51,7 @@ Public Class 金庫Dialog
                     End If
                     ' The item ID becomes the node key, and the rename menu reads it back from
                     ' Name. The same ID may appear more than once in one container.
-                    TreeView1.Nodes(userName(userNo)).Nodes(filePath(j)).Nodes.Add(itemId.ToString, itemName)
+                    TreeView1.Nodes(userName(userNo)).Nodes(containerName(j)).Nodes.Add(itemId.ToString, itemName)
                 Next i
             End If
         Next j
@@ -83,38 +83,38 @@ Public Class 金庫Dialog
         Dim k As Integer
         Dim l As Integer
         Dim totalCount() As Integer
-        Dim ary(,) As Integer
+        Dim containerCount(,) As Integer
         Dim totaladd As Integer
-        Dim filePath(4) As String
+        Dim containerName(4) As String
 
-        filePath(0) = "モグ金庫"
-        filePath(1) = "モグロッカー"
-        filePath(2) = "収納"
-        filePath(3) = "手持ち"
-        filePath(4) = "モグサッチェル"
-        ReDim ary(userCount - 1, filePath.Length - 1)
+        containerName(0) = "モグ金庫"
+        containerName(1) = "モグロッカー"
+        containerName(2) = "収納"
+        containerName(3) = "手持ち"
+        containerName(4) = "モグサッチェル"
+        ReDim containerCount(userCount - 1, containerName.Length - 1)
         ReDim totalCount(userCount - 1)
         totaladd = 0
         For l = 0 To userCount - 1
             For k = 0 To 4
                 ' A container whose file was missing at load has no node.
-                If TreeView1.Nodes(userName(l)).Nodes(filePath(k)) Is Nothing Then Continue For
-                j = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).GetNodeCount(False)
+                If TreeView1.Nodes(userName(l)).Nodes(containerName(k)) Is Nothing Then Continue For
+                j = TreeView1.Nodes(userName(l)).Nodes(containerName(k)).GetNodeCount(False)
                 For i = 0 To j - 1
                     ' Like also treats ? and # in the search text as wildcards, a [ is matched as
                     ' itself, and empty text matches every item.
-                    If Not TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).Text Like "*" & TextBox1.Text.Replace("[", "[[]") & "*" Then
-                        TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).ForeColor = Color.Gray
+                    If Not TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Nodes(i).Text Like "*" & TextBox1.Text.Replace("[", "[[]") & "*" Then
+                        TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Nodes(i).ForeColor = Color.Gray
                     Else
-                        TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(i).ForeColor = Color.Blue
-                        ary(l, k) += 1
+                        TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Nodes(i).ForeColor = Color.Blue
+                        containerCount(l, k) += 1
                         totalCount(l) += 1
                         totaladd += 1
                     End If
                 Next i
                 ' Splitting on the full-width space drops the count left by the previous search,
                 ' so counts do not pile up on the label.
-                TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Text = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Text.Split("　")(0) + "　(" + ary(l, k).ToString() + ")"
+                TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Text = TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Text.Split("　")(0) + "　(" + containerCount(l, k).ToString() + ")"
             Next k
             TreeView1.Nodes(userName(l)).Text = TreeView1.Nodes(userName(l)).Text.Split("　")(0) + "　(" + totalCount(l).ToString() + ")"
         Next l
@@ -125,22 +125,22 @@ Public Class 金庫Dialog
         Dim j As Integer
         Dim k As Integer
         Dim l As Integer
-        Dim filePath(4) As String
-        filePath(0) = "モグ金庫"
-        filePath(1) = "モグロッカー"
-        filePath(2) = "収納"
-        filePath(3) = "手持ち"
-        filePath(4) = "モグサッチェル"
+        Dim containerName(4) As String
+        containerName(0) = "モグ金庫"
+        containerName(1) = "モグロッカー"
+        containerName(2) = "収納"
+        containerName(3) = "手持ち"
+        containerName(4) = "モグサッチェル"
         For l = 0 To userCount - 1
             For k = 0 To 4
-                If TreeView1.Nodes(userName(l)).Nodes(filePath(k)) Is Nothing Then Continue For
-                i = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).GetNodeCount(False)
+                If TreeView1.Nodes(userName(l)).Nodes(containerName(k)) Is Nothing Then Continue For
+                i = TreeView1.Nodes(userName(l)).Nodes(containerName(k)).GetNodeCount(False)
                 For j = 0 To i - 1
-                    TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Nodes(j).ForeColor = Color.Black
+                    TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Nodes(j).ForeColor = Color.Black
                 Next j
                 ' Character and container keys equal their first labels, so Name restores the text
                 ' without the count.
-                TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Text = TreeView1.Nodes(userName(l)).Nodes(filePath(k)).Name
+                TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Text = TreeView1.Nodes(userName(l)).Nodes(containerName(k)).Name
             Next k
             TreeView1.Nodes(userName(l)).Text = TreeView1.Nodes(userName(l)).Name
         Next l
