@@ -180,7 +180,6 @@ Public Class 金庫Dialog
     End Sub
 
     Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
-        Dim tree As TreeView = CType(sender, TreeView)
         Dim ht As TreeViewHitTestInfo
         If e.Button = Windows.Forms.MouseButtons.Left Then
             If Not e.Node.Parent Is Nothing Then
@@ -226,8 +225,7 @@ Public Class 金庫Dialog
     End Sub
 
     Private Sub 検索ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 検索ToolStripMenuItem.Click
-        Dim itemId As String = TreeView1.SelectedNode.Text
-        TextBox1.Text = itemId
+        TextBox1.Text = TreeView1.SelectedNode.Text
         検索()
     End Sub
 
