@@ -10,9 +10,8 @@ Namespace My
             ' The registry value is joined directly to "user", so it must already end with a
             ' backslash.
             For Each userdirfile In My.Computer.FileSystem.GetDirectories(ffInstDir & "user")
-                Dim temp As String = userdirfile
                 ' Keeps only the last path segment, the profile folder's own name.
-                Dim str() As String = temp.Split(System.IO.Path.DirectorySeparatorChar)
+                Dim str() As String = userdirfile.Split(System.IO.Path.DirectorySeparatorChar)
                 userdir(userCount) = str(str.Length - 1)
                 userCount = userCount + 1
             Next
