@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-Imports System.IO
 Public Class MainScr
 
     ''' <summary>

@@ -1,4 +1,3 @@
-Imports System.IO
 Public Class 金庫Dialog
     Private m_x As Integer
     Private m_y As Integer
